@@ -1,0 +1,537 @@
+Option Explicit On
+Imports DevExpress.XtraEditors
+Imports System.IO.Ports
+Imports System.Threading
+Imports Microsoft.Win32
+Imports DevExpress.Utils
+Imports System.Runtime.InteropServices
+Imports System.Text
+Partial Public Class MainForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Dim ReadChar As BT_DLL.GATTCharacter
+    Dim WriteCharPass As BT_DLL.GATTCharacter
+
+    Public Clamp1 As Clamp
+    Public Clamp2 As Clamp
+    Public BigBag As Clamp
+
+    Dim bufferString As String
+    ''' <summary>
+    ''' 1 while inside an STX...ETX frame, 0 otherwise.
+    ''' </summary>
+    Dim prenos As Byte
+    ''' <summary>
+    ''' True once ETX has closed the frame held in bufferString.
+    ''' </summary>
+    Dim Zprava_prijata As Boolean
+
+    Dim state_1 As Byte
+    Dim state_2 As Byte
+
+    Dim WatchDog As System.Threading.Timer
+
+    Dim ReturnKey As String
+
+    Public PasswordCounter As Integer
+
+    Public ServiceMode_Main As Boolean
+
+    Public BLEDataIn As String
+
+    Public ServiceMode As Boolean
+    Public MasterPin As String
+
+    Public CheckThePIN As Boolean
+
+    Friend WithEvents COMPort As System.IO.Ports.SerialPort
+    Friend WithEvents picRefresh As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents lblFW As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents btnEditSN As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents gcServiceMode As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents chcClamp1 As System.Windows.Forms.CheckBox
+    Friend WithEvents chcClamp2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chcBB As System.Windows.Forms.CheckBox
+    Friend WithEvents lblDebug As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblStatusPin As DevExpress.XtraEditors.LabelControl
+
+
+    Public Function Calculate_message_lenght(ByRef message As String) As String
+        Dim message_lenght As String = ""
+
+        Dim number As Short
+        Dim lenght As Short
+
+        ' The length field counts the message plus two, padded to two digits: "Z,1234" (6
+        ' characters) gives "08,Z,1234,".
+        number = Len(message) + 2
+        lenght = 2
+
+        message_lenght = Number_to_string(number, lenght) & "," & message & ","
+
+        Return message_lenght
+    End Function
+
+    Public Function Number_to_string(ByRef number As Short, ByRef lenght As Short) As String
+        Dim stringnumber As String = ""
+
+        ' Str puts a leading space before non-negative numbers, and the loop bound counts it, so 8
+        ' gets one zero and becomes "08". Numbers wider than lenght are not cut.
+        If Len(Replace(Str(number), " ", "")) < lenght Then
+            Dim loop_count As Short
+
+            For loop_count = 0 To lenght - Len(Str(number))
+                stringnumber = stringnumber & "0"
+            Next
+        End If
+        stringnumber = stringnumber & Str(number)
+
+        stringnumber = Replace(stringnumber, " ", "")
+        Return stringnumber
+    End Function
+
+    Public Sub Message_output(outstring As String, FunctionType As String)
+
+
+        Dim LoopCount As Integer
+
+
+        My.Application.DoEvents()
+
+        ' A failed write is swallowed, and the wait for the reply still runs.
+        Try
+            COMPort.Write(outstring)
+
+            StatusText = "SEND: " & outstring
+        Catch ex As Exception
+
+        End Try
+
+        LoopCount = 0
+
+        ' DoEvents keeps the UI thread pumping so the Invoke from COMPort_OnComm can run while
+        ' this method waits.
+        Do Until ReturnKey.ToUpper = FunctionType.ToUpper
+            System.Windows.Forms.Application.DoEvents()
+            LoopCount = LoopCount + 1
+            Threading.Thread.Sleep(10)
+
+            ' Polls about every 10 ms for up to 101 passes, roughly one second plus message
+            ' handling, then reports a timeout.
+            If LoopCount > 100 Then
+                StatusText = "Timeout Error: " & FunctionType
+                SetTimerImage(False, picRefresh, True)
+
+                Exit Sub
+            End If
+
+            ' A reply key of X, Y or Z ends the wait early even when another key was expected.
+            If ReturnKey = "X" Or ReturnKey = "Z" Or ReturnKey = "Y" Then Exit Do
+
+        Loop
+    End Sub
+
+    Private Sub COMPort_OnComm(eventSender As Object, eventArgs As EventArgs)
+
+
+        Try
+            Dim PomString As String
+            Dim Obsluha As Delegate_Obsluha_Buffer
+
+            Obsluha = New Delegate_Obsluha_Buffer(AddressOf Obsluha_Buffer)
+
+            ' Drains all waiting bytes. STX (Chr 2) clears the buffer and starts a frame, and ETX
+            ' (Chr 3) ends it and is kept in bufferString. Bytes outside a frame are dropped, and
+            ' a new STX mid-frame starts over.
+            While COMPort.BytesToRead > 0
+
+
+                PomString = Chr(COMPort.ReadChar)
+                If PomString = Chr(2) Then
+                    prenos = 1
+                    bufferString = ""
+                    Zprava_prijata = False
+                ElseIf prenos = 1 Then
+                    If PomString = Chr(3) Then
+                        prenos = 0
+                        Zprava_prijata = True
+                        bufferString = bufferString & PomString
+                    Else
+                        If Zprava_prijata = False Then
+                            bufferString = bufferString & PomString
+                        End If
+                    End If
+
+                End If
+
+            End While
+
+            ' Runs once per burst, after the drain, and waits for the UI thread. Only the state at
+            ' the end of the burst counts: an STX after a finished frame clears it before this
+            ' check.
+            If Zprava_prijata = True Then Me.Invoke(Obsluha)
+
+        Catch ex As Exception
+
+            ' On any error both port buffers are emptied and the parser reset, so reading resumes
+            ' at the next STX.
+            If COMPort.IsOpen = True Then
+
+                COMPort.DiscardInBuffer()
+
+                COMPort.DiscardOutBuffer()
+                Zprava_prijata = False
+                bufferString = ""
+                prenos = 0
+
+            End If
+
+        End Try
+
+
+    End Sub
+
+    Public Function SendPassword(ServiceMode As Boolean) As Boolean
+        ' Refresh is paused for the whole exchange and resumed at the end on both the OK and the
+        ' cancel path.
+        PauseRefresh()
+
+        ProgressChange(False, "")
+
+        Using newdialog As New PinDialog()
+            If newdialog.ShowDialog() = DialogResult.OK Then
+
+                ServiceMode_Main = ServiceMode
+                Dim TmpPIN As String = newdialog.txtPin.Text
+                MasterPin = TmpPIN
+
+                If My.Settings.COMType = False Then
+
+
+                    Dim AcMessage As String = ""
+
+                    AcMessage = "Z," & TmpPIN
+
+
+                    AcMessage = Calculate_message_lenght(AcMessage)
+                    AcMessage = Calculate_CRC_output_message(AcMessage)
+
+                    SetText(AcMessage.Trim, lblDebug)
+                    Message_output(AcMessage, "Z")
+
+                Else
+                    ' The PIN goes out as a big-endian 32-bit value in the first four of 14 bytes,
+                    ' and the rest stay zero. BitConverter gives the bytes lowest first here,
+                    ' hence the reversed copy: PIN 1234 (0x000004D2) becomes 00 00 04 D2.
+                    Dim writebytes() As Byte = New Byte(14 - 1) {}
+
+                    Dim pomscale As Byte()
+                    pomscale = Nothing
+                    ' CInt throws if the PIN text is not a whole number within Integer range.
+                    pomscale = BitConverter.GetBytes(CInt(TmpPIN))
+
+                    writebytes(0) = pomscale(3)
+                    writebytes(1) = pomscale(2)
+                    writebytes(2) = pomscale(1)
+                    writebytes(3) = pomscale(0)
+
+                    ProgressChange(True, "...")
+                    Dim res As Integer = WriteWithWatchDog(Me.WriteCharPass, writebytes)
+
+                    StatusText = "WRITE =" & res.ToString
+
+                    Thread.Sleep(500)
+                    ' The flag is raised only after the write and a pause. The next status frame
+                    ' that ParseDataBLERead handles after this is then taken as the answer to this
+                    ' PIN.
+                    CheckThePIN = True    ' Ok , send this
+                    Thread.Sleep(1500)
+                    ProgressChange(False, "")
+
+
+                End If
+
+                ' True means only that the dialog was confirmed; for Bluetooth, whether the device
+                ' accepted the PIN is reported later in ParseDataBLERead.
+                SendPassword = True
+
+            Else
+                SendPassword = False
+            End If
+        End Using
+
+
+        ' Counted on every call, including a cancelled dialog.
+        PasswordCounter += 1
+
+        ContinueRefresh()
+
+
+    End Function
+
+
+    Private Sub ParseDataBLERead(value() As Byte)
+        Dim txt As String
+
+        ChangeCultureInfo()
+
+        txt = ""
+        If value Is Nothing Then
+            StatusText = "ERROR - no data!!!"
+            Exit Sub
+        End If
+        ' A first byte of 255 marks a frame that is ignored entirely.
+        If value(0) = 255 Then Exit Sub
+
+        For Each b As Byte In value
+            txt &= " - " & b.ToString
+        Next
+
+        StatusText = txt
+
+        Dim PomADClamp1 As Integer
+        Dim PomADClamp2 As Integer
+        Dim PomADBigbag As Integer
+        ' Frames hold big-endian 16-bit words and need at least 26 bytes; bytes 0x01 0x2C read as
+        ' 300.
+        PomADClamp1 = value(1) + value(0) * 256
+        PomADClamp2 = value(3) + value(2) * 256
+        PomADBigbag = value(5) + value(4) * 256
+
+        ' With chcBB checked only the big bag reading is shown, otherwise both clamps.
+        If chcBB.Checked = True Then
+
+            SetText(Val(PomADBigbag), BigBag.lblAD)
+        Else
+            SetText(Val(PomADClamp1), Clamp1.lblAD)
+            SetText(Val(PomADClamp2), Clamp2.lblAD)
+        End If
+
+        Dim state1 As Integer = value(7) + value(6) * 256
+        Dim state2 As Integer = value(9) + value(8) * 256
+        Dim state3 As Integer = value(11) + value(10) * 256
+
+        ' Words 9-11 come first and words 6-8 follow the dash, giving for example "1.2.3 - 4.5.6".
+        Dim firmware As String = (value(19) + value(18) * 256).ToString & "." & (value(21) + value(20) * 256).ToString & "." & (value(23) + value(22) * 256).ToString & " - " & (value(13) + value(12) * 256).ToString & "." & (value(15) + value(14) * 256).ToString & "." & (value(17) + value(16) * 256).ToString
+
+        ' Set only while the label has fewer than 5 characters, so the version from the first
+        ' frame stays.
+        If lblFW.Text.Length < 5 Then
+            SetText("Firmware " & firmware, lblFW)
+        End If
+        ' Bit 0 of the word in bytes 24-25 (the lowest bit of byte 25) drives ServiceMode and
+        ' every SetVisible and SetEnabled below.
+        Dim BitArray1 As New System.Collections.BitArray(BitConverter.GetBytes(value(25) + value(24) * 256))
+
+        ' Only the first frame after SendPassword raises the PIN message. The watchdog is stopped
+        ' before the modal message box, which blocks until it is dismissed.
+        If CheckThePIN = True Then
+            WatchDog.Change(Timeout.Infinite, Timeout.Infinite)
+            Thread.Sleep(100)
+            CheckThePIN = False
+            If BitArray1(0) = True Then
+                StatusText = "Password OK"
+
+                System.Windows.Forms.MessageBox.Show(My.Resources.PINOK, "PIN", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
+                ServiceMode_Main = False
+                SetText("PIN OK", lblStatusPin)
+
+            Else
+
+                StatusText = "Password False"
+                System.Windows.Forms.MessageBox.Show(My.Resources.PasswordWrong, "PIN", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+                SetText("READ ONLY", lblStatusPin)
+
+            End If
+
+            ServiceMode = BitArray1(0)
+            SetVisible(BitArray1(0), gcServiceMode)
+            SetEnabled(BitArray1(0), btnEditSN)
+            SetEnabled(BitArray1(0), Clamp1.btnWriteLimits)
+            SetEnabled(BitArray1(0), Clamp2.btnWriteLimits)
+            SetEnabled(BitArray1(0), BigBag.btnWriteLimits)
+            SetEnabled(BitArray1(0), Clamp2.spLower)
+            SetEnabled(BitArray1(0), Clamp2.spUpper)
+
+
+        End If
+        ' Catches service-mode changes that arrive without a PIN request. Right after the block
+        ' above the values already match, so the controls are not set twice.
+        If ServiceMode <> BitArray1(0) Then
+            ServiceMode = BitArray1(0)
+            SetVisible(BitArray1(0), gcServiceMode)
+            SetEnabled(BitArray1(0), btnEditSN)
+            SetEnabled(BitArray1(0), Clamp1.btnWriteLimits)
+            SetEnabled(BitArray1(0), Clamp2.btnWriteLimits)
+            SetEnabled(BitArray1(0), BigBag.btnWriteLimits)
+            SetEnabled(BitArray1(0), Clamp2.spLower)
+            SetEnabled(BitArray1(0), Clamp2.spUpper)
+        End If
+
+
+        Dim BitArray_1 As New System.Collections.BitArray(BitConverter.GetBytes(state1))
+        Dim BitArray_2 As New System.Collections.BitArray(BitConverter.GetBytes(state2))
+        Dim BitArray_3 As New System.Collections.BitArray(BitConverter.GetBytes(state3))
+        If chcClamp1.Checked = True Then
+
+            ' States 0 and 4 show red, and 1 shows Grounded with red. States 2 and 6 show Tanker
+            ' connected and 5 shows Tank earthed, all with green. Any other value leaves the
+            ' display as it was. state_1 keeps 0 for red, 2 for states 1 and 5, and 1 for states 2
+            ' and 6.
+            Select Case state1
+                Case 0
+                    SetText(My.Resources.NotGrounded, Clamp1.lblState)
+                    SetPic(My.Resources.light_grey, Clamp1.picGreen)
+                    SetPic(My.Resources.light_red, Clamp1.picRed)
+                    state_1 = 0
+                Case 1
+                    SetText(My.Resources.Grounded, Clamp1.lblState)
+                    SetPic(My.Resources.light_grey, Clamp1.picGreen)
+                    SetPic(My.Resources.light_red, Clamp1.picRed)
+                    state_1 = 2
+                Case 2
+                    SetText(My.Resources.TankerConnected, Clamp1.lblState)
+                    SetPic(My.Resources.light_green, Clamp1.picGreen)
+                    SetPic(My.Resources.light_grey, Clamp1.picRed)
+                    state_1 = 1
+                Case 4
+                    SetText(My.Resources.NotGrounded, Clamp1.lblState)
+                    SetPic(My.Resources.light_grey, Clamp1.picGreen)
+                    SetPic(My.Resources.light_red, Clamp1.picRed)
+                    state_1 = 0
+                Case 5
+                    SetText(My.Resources.TankEarthed, Clamp1.lblState)
+                    SetPic(My.Resources.light_green, Clamp1.picGreen)
+                    SetPic(My.Resources.light_grey, Clamp1.picRed)
+                    state_1 = 2
+                Case 6
+                    SetText(My.Resources.TankerConnected, Clamp1.lblState)
+                    SetPic(My.Resources.light_green, Clamp1.picGreen)
+                    SetPic(My.Resources.light_grey, Clamp1.picRed)
+                    state_1 = 1
+            End Select
+
+        End If
+        If chcClamp2.Checked = True Then
+
+            Select Case state2
+                Case 0
+                    SetText(My.Resources.NotGrounded, Clamp2.lblState)
+                    SetPic(My.Resources.light_grey, Clamp2.picGreen)
+                    SetPic(My.Resources.light_red, Clamp2.picRed)
+                    state_2 = 0
+                Case 1
+                    SetText(My.Resources.Grounded, Clamp2.lblState)
+                    SetPic(My.Resources.light_grey, Clamp2.picGreen)
+                    SetPic(My.Resources.light_red, Clamp2.picRed)
+                    state_2 = 2
+                Case 2
+                    SetText(My.Resources.TankerConnected, Clamp2.lblState)
+                    SetPic(My.Resources.light_green, Clamp2.picGreen)
+                    SetPic(My.Resources.light_grey, Clamp2.picRed)
+                    state_2 = 1
+                Case 4
+                    SetText(My.Resources.NotGrounded, Clamp2.lblState)
+                    SetPic(My.Resources.light_grey, Clamp2.picGreen)
+                    SetPic(My.Resources.light_red, Clamp2.picRed)
+                    state_2 = 0
+                Case 5
+                    SetText(My.Resources.TankEarthed, Clamp2.lblState)
+                    SetPic(My.Resources.light_green, Clamp2.picGreen)
+                    SetPic(My.Resources.light_grey, Clamp2.picRed)
+                    state_2 = 2
+                Case 6
+                    SetText(My.Resources.TankerConnected, Clamp2.lblState)
+                    SetPic(My.Resources.light_green, Clamp2.picGreen)
+                    SetPic(My.Resources.light_grey, Clamp2.picRed)
+                    state_2 = 1
+            End Select
+
+        End If
+        If chcBB.Checked = True Then
+
+            Select Case state3
+                ' State 3 leaves the big bag display unchanged.
+                Case 3
+
+                Case 0
+                    SetText(My.Resources.NotGrounded, BigBag.lblState)
+                    SetPic(My.Resources.light_grey, BigBag.picGreen)
+                    SetPic(My.Resources.light_red, BigBag.picRed)
+                    state_1 = 0
+
+                Case 1
+                    SetText(My.Resources.Grounded, BigBag.lblState)
+                    SetPic(My.Resources.light_grey, BigBag.picGreen)
+                    SetPic(My.Resources.light_red, BigBag.picRed)
+                    state_1 = 2
+
+                Case 2
+                    SetText(My.Resources.TankerConnected, BigBag.lblState)
+                    SetPic(My.Resources.light_green, BigBag.picGreen)
+                    SetPic(My.Resources.light_grey, BigBag.picRed)
+                    state_1 = 1
+
+                Case 4
+                    SetText(My.Resources.NotGrounded, BigBag.lblState)
+                    SetPic(My.Resources.light_grey, BigBag.picGreen)
+                    SetPic(My.Resources.light_red, BigBag.picRed)
+                    state_1 = 0
+
+                Case 5
+                    SetText(My.Resources.TankEarthed, BigBag.lblState)
+                    SetPic(My.Resources.light_green, BigBag.picGreen)
+                    SetPic(My.Resources.light_grey, BigBag.picRed)
+                    state_1 = 2
+
+                Case 6
+                    SetText(My.Resources.TankerConnected, BigBag.lblState)
+                    SetPic(My.Resources.light_green, BigBag.picGreen)
+                    SetPic(My.Resources.light_grey, BigBag.picRed)
+                    state_1 = 1
+
+
+            End Select
+        End If
+
+    End Sub
+
+    Private Sub ParseDataBLEWrite(value() As Byte)
+        Dim txt As String
+        txt = ""
+        If value Is Nothing Then
+            StatusText = "ERROR - no data!!!"
+            Exit Sub
+        End If
+        For Each b As Byte In value
+            txt = txt & " - " & b.ToString
+        Next
+
+        ' Applied only when the byte dump differs from the stored one or none is stored. Identical
+        ' repeated frames leave the spin edits untouched, so values typed since the last change
+        ' stay on screen.
+        If BLEDataIn <> txt Or BLEDataIn = "" Then
+            ' Needs at least 14 bytes. Six big-endian words give the lower and upper limits for
+            ' clamp 1, clamp 2 and the big bag, and byte 13 goes to Set_Up_Config.
+            SetSpinEdit(Val((value(1) + value(0) * 256)), Clamp1.spLower)
+            SetSpinEdit(Val((value(3) + value(2) * 256)), Clamp1.spUpper)
+            SetSpinEdit(Val((value(5) + value(4) * 256)), Clamp2.spLower)
+            SetSpinEdit(Val((value(7) + value(6) * 256)), Clamp2.spUpper)
+            SetSpinEdit(Val((value(9) + value(8) * 256)), BigBag.spLower)
+            SetSpinEdit(Val((value(11) + value(10) * 256)), BigBag.spUpper)
+
+            Set_Up_Config(value(13))
+
+            BLEDataIn = txt
+
+            StatusText = txt
+
+            Exit Sub
+
+        Else
+            Exit Sub
+        End If
+
+    End Sub
+
+End Class
