@@ -1,6 +1,13 @@
 Partial Class MainForm
     Inherits DevExpress.XtraEditors.XtraForm
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
@@ -646,4 +653,35 @@ Partial Class MainForm
 
     End Sub
 
+    Friend WithEvents pcClamp1 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents pcClamp2 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents mmStatus As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents lblClamp1 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblClamp2 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblBigBag As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents pcBigBag As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents lblSN As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents gcDevice As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents GroupControl1 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents lblBLE As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblClassic As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents tgBT As DevExpress.XtraEditors.ToggleSwitch
+    Friend WithEvents lblWD As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents picBLE As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents picWatchDog As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents lblStatusBLE As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents btnConnect As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmbCOM As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents cmbLanguage As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents btnRefresh As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents picBack As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents btnReload As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents gcFunctions As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents btnServiceMode As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lblVersion As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents chcTC As System.Windows.Forms.CheckBox
+    Friend WithEvents chcRelay2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chcFlashing2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chcRelay1 As System.Windows.Forms.CheckBox
+    Friend WithEvents chcFlashing1 As System.Windows.Forms.CheckBox
 End Class

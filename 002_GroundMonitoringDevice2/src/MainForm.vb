@@ -55,6 +55,32 @@ Partial Public Class MainForm
     Friend WithEvents lblDebug As DevExpress.XtraEditors.LabelControl
     Friend WithEvents lblStatusPin As DevExpress.XtraEditors.LabelControl
 
+    ''' <summary>
+    ''' The Bluetooth LE link, and the 14-byte limits characteristic beside ReadChar and WriteCharPass.
+    ''' </summary>
+    Dim BLE As New BT_DLL.DLLMain
+    Dim LimitsChar As BT_DLL.GATTCharacter
+    Const StatusUUID As String = "FFF1"
+    Const LimitsUUID As String = "FFF2"
+    Const PinUUID As String = "FFF3"
+
+    ''' <summary>
+    ''' Background refresh (one tick at a time, re-armed while RefreshOn) and the watchdog's time in ms.
+    ''' </summary>
+    Dim RefreshTimer As System.Threading.Timer
+    Dim RefreshOn As Boolean
+    Dim Blink As Boolean
+    Const WatchDogTime As Integer = 5000
+
+    ''' <summary>
+    ''' Mono raises no DataReceived: this timer reads the port while bytes wait.
+    ''' </summary>
+    Dim WithEvents PollTimer As New System.Windows.Forms.Timer With {.Interval = 50}
+
+    Dim Language As Globalization.CultureInfo = Thread.CurrentThread.CurrentUICulture
+
+    Public Delegate Sub Delegate_Obsluha_Buffer()
+
 
     Public Function Calculate_message_lenght(ByRef message As String) As String
         Dim message_lenght As String = ""
@@ -532,6 +558,336 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
+    End Sub
+
+    Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Clamp1 = New Clamp With {.Dock = DockStyle.Fill}
+        Clamp2 = New Clamp With {.Dock = DockStyle.Fill}
+        BigBag = New Clamp With {.Dock = DockStyle.Fill, .BigBag = True}
+        pcClamp1.Controls.Add(Clamp1)
+        pcClamp2.Controls.Add(Clamp2)
+        pcBigBag.Controls.Add(BigBag)
+
+        LoadPorts()
+        cmbCOM.SelectedItem = My.Settings.COMPort
+        tgBT.IsOn = My.Settings.COMType
+        lblVersion.Text = My.Resources.Version & " " & My.Application.Info.Version.ToString
+        gcServiceMode.Visible = False
+
+        WatchDog = New System.Threading.Timer(AddressOf WatchDog_Elapsed, Nothing, Timeout.Infinite, Timeout.Infinite)
+        RefreshTimer = New System.Threading.Timer(AddressOf RefreshBLE, Nothing, Timeout.Infinite, Timeout.Infinite)
+    End Sub
+
+    Private Sub LoadPorts()
+        cmbCOM.Properties.Items.Clear()
+        cmbCOM.Properties.Items.AddRange(SerialPort.GetPortNames())
+    End Sub
+
+    Private Sub btnRefresh_Click(sender As Object, e As EventArgs) Handles btnRefresh.Click
+        ProgressChange(True, My.Resources.LoadingPorts)
+        LoadPorts()
+        ProgressChange(False, "")
+    End Sub
+
+    Private Sub tgBT_Toggled(sender As Object, e As EventArgs) Handles tgBT.Toggled
+        ' True = Bluetooth LE, False = serial port (Classic).
+        My.Settings.COMType = tgBT.IsOn
+    End Sub
+
+    Private Sub cmbLanguage_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbLanguage.SelectedIndexChanged
+        ' In the order of the items: English, Čeština, Slovenčina, Deutsch.
+        Language = New Globalization.CultureInfo({"en", "cs", "sk", "de"}(cmbLanguage.SelectedIndex))
+        ChangeCultureInfo()
+    End Sub
+
+    ''' <summary>
+    ''' Gives the running thread the UI culture picked in cmbLanguage, so My.Resources strings come in that language.
+    ''' </summary>
+    Public Sub ChangeCultureInfo()
+        Thread.CurrentThread.CurrentUICulture = Language
+    End Sub
+
+    Private Sub btnServiceMode_Click(sender As Object, e As EventArgs) Handles btnServiceMode.Click
+        SendPassword(True)
+    End Sub
+
+    Private Sub btnReload_Click(sender As Object, e As EventArgs) Handles btnReload.Click
+        ' The next refresh then puts the device's limits back over typed values.
+        BLEDataIn = ""
+    End Sub
+
+    Private Sub btnConnect_Click(sender As Object, e As EventArgs) Handles btnConnect.Click
+        If My.Settings.COMType = False Then
+            ConnectClassic()
+        Else
+            ConnectBLE()
+        End If
+    End Sub
+
+    Private Sub ConnectClassic()
+        If COMPort.IsOpen Then
+            PollTimer.Stop()
+            RemoveHandler COMPort.DataReceived, AddressOf COMPort_OnComm
+            COMPort.Close()
+            btnConnect.Text = My.Resources.Connect
+            Exit Sub
+        End If
+
+        Try
+            My.Settings.COMPort = cmbCOM.Text
+            COMPort.PortName = My.Settings.COMPort
+            COMPort.Open()
+        Catch ex As Exception
+            StatusText = ex.Message
+            System.Windows.Forms.MessageBox.Show(My.Resources.FailedToConnect, My.Resources.Port, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+            Exit Sub
+        End Try
+
+        ReturnKey = ""
+        AddHandler COMPort.DataReceived, AddressOf COMPort_OnComm
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then PollTimer.Start()
+        btnConnect.Text = My.Resources.Disconnect
+    End Sub
+
+    Private Sub PollTimer_Tick(sender As Object, e As EventArgs) Handles PollTimer.Tick
+        If COMPort.IsOpen AndAlso COMPort.BytesToRead > 0 Then COMPort_OnComm(COMPort, EventArgs.Empty)
+    End Sub
+
+    Private Sub ConnectBLE()
+        If BLE.CheckStatus.statusCon Then
+            PauseRefresh()
+            BLE.DLLDisconnect()
+            ShowBLEStatus()
+            btnConnect.Text = My.Resources.Connect
+            Exit Sub
+        End If
+
+        BLE.InitializeBL("GMD", "GROUND")
+        If Not BLE.ConnectClient(BLE.MainDevice) Then
+            System.Windows.Forms.MessageBox.Show(My.Resources.FailedToConnect, "BLE", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
+        BLE.GetServices()
+        For Each service As BT_DLL.GATTService In BLE.ServiceList
+            BLE.GetCharacteristics(service)
+            For Each character As BT_DLL.GATTCharacter In BLE.CharList
+                Select Case character.UUIDString
+                    Case StatusUUID
+                        ReadChar = character
+                    Case PinUUID
+                        WriteCharPass = character
+                    Case LimitsUUID
+                        LimitsChar = character
+                End Select
+            Next
+        Next
+
+        ShowBLEStatus()
+        btnConnect.Text = My.Resources.Disconnect
+        BLEDataIn = ""
+        ContinueRefresh()
+    End Sub
+
+    ''' <summary>
+    ''' picBLE and lblStatusBLE follow CheckStatus; True while connected.
+    ''' </summary>
+    Private Function ShowBLEStatus() As Boolean
+        Dim status As BT_DLL.StatusObj = BLE.CheckStatus()
+        SetPic(status.pic, picBLE)
+        SetText(status.statusText, lblStatusBLE)
+        Return status.statusCon
+    End Function
+
+    Private Sub RefreshBLE(ByVal state As Object)
+        Blink = Not Blink
+        SetTimerImage(Blink, picRefresh, False)
+
+        WatchDog.Change(WatchDogTime, Timeout.Infinite)
+        Try
+            ParseDataBLERead(BLE.ReadCharteristic(ReadChar))
+            ParseDataBLEWrite(BLE.ReadCharteristic(LimitsChar))
+        Catch ex As Exception
+            StatusText = ex.Message
+        End Try
+        WatchDog.Change(Timeout.Infinite, Timeout.Infinite)
+
+        If ShowBLEStatus() And RefreshOn Then RefreshTimer.Change(My.Settings.TimerRefresh, Timeout.Infinite)
+    End Sub
+
+    Public Sub PauseRefresh()
+        RefreshOn = False
+        RefreshTimer.Change(Timeout.Infinite, Timeout.Infinite)
+    End Sub
+
+    ''' <summary>
+    ''' Restarts the refresh, while Bluetooth LE is connected.
+    ''' </summary>
+    Public Sub ContinueRefresh()
+        RefreshOn = BLE.CheckStatus.statusCon
+        If RefreshOn Then RefreshTimer.Change(My.Settings.TimerRefresh, Timeout.Infinite)
+    End Sub
+
+    ''' <summary>
+    ''' A read or write that did not return in time: refresh stops and the link is dropped.
+    ''' </summary>
+    Private Sub WatchDog_Elapsed(ByVal state As Object)
+        PauseRefresh()
+        SetPic(My.Resources.light_R_ERR, picWatchDog)
+        SetText("WATCHDOG", lblWD)
+        StatusText = "WATCHDOG: no answer from the device"
+        BLE.DLLForceDisconnect()
+        ShowBLEStatus()
+        SetText(My.Resources.Connect, btnConnect)
+    End Sub
+
+    Public Function WriteWithWatchDog(ByVal character As BT_DLL.GATTCharacter, ByVal bytes() As Byte) As Integer
+        WatchDog.Change(WatchDogTime, Timeout.Infinite)
+        WriteWithWatchDog = BLE.WriteCharteristic(character, bytes)
+        WatchDog.Change(Timeout.Infinite, Timeout.Infinite)
+    End Function
+
+    ''' <summary>
+    ''' Writes a clamp's lower and upper limits as big-endian words at its place in the limits
+    ''' characteristic: Clamp1 bytes 0-3, Clamp2 4-7, BigBag 8-11.
+    ''' </summary>
+    Public Sub WriteLimits(ByVal clamp As Clamp)
+        If clamp.spLower.Value >= clamp.spUpper.Value Then
+            System.Windows.Forms.MessageBox.Show(My.Resources.ErrorLimits, "Limits", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
+        Dim position As Integer = If(clamp Is Clamp1, 0, If(clamp Is Clamp2, 4, 8))
+        Dim lower As Integer = clamp.spLower.Value
+        Dim upper As Integer = clamp.spUpper.Value
+        Dim bytes() As Byte = {CByte(lower \ 256), CByte(lower Mod 256), CByte(upper \ 256), CByte(upper Mod 256)}
+
+        PauseRefresh()
+        WatchDog.Change(WatchDogTime, Timeout.Infinite)
+        Dim res As Integer = BLE.WriteData(LimitsChar, LimitsUUID, position, bytes)
+        WatchDog.Change(Timeout.Infinite, Timeout.Infinite)
+
+        StatusText = My.Resources.WriteStatus & " " & res.ToString
+        System.Windows.Forms.MessageBox.Show(If(res = 0, My.Resources.WriteOk, My.Resources.WriteStatus & " " & res.ToString), "Limits", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
+        ContinueRefresh()
+    End Sub
+
+    ''' <summary>
+    ''' Bits 0-7: Flashing1, Relay1, Flashing2, Relay2, Clamp1, Clamp2, TC, BigBag.
+    ''' </summary>
+    Public Sub Set_Up_Config(ByVal config As Byte)
+        Dim boxes() As CheckBox = {chcFlashing1, chcRelay1, chcFlashing2, chcRelay2, chcClamp1, chcClamp2, chcTC, chcBB}
+        For i As Integer = 0 To 7
+            Dim box As CheckBox = boxes(i)
+            Dim bit As Boolean = (config And (1 << i)) <> 0
+            OnUI(box, Sub() box.Checked = bit)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Appends the CRC of the message (four hex digits) and wraps it all in STX ... ETX.
+    ''' </summary>
+    Public Function Calculate_CRC_output_message(ByVal message As String) As String
+        Return Chr(2) & message & Calculate_CRC(message).ToString("X4") & Chr(3)
+    End Function
+
+    ''' <summary>
+    ''' CRC-16/CCITT (polynomial 0x1021, start 0xFFFF) of the message's characters.
+    ''' </summary>
+    Public Function Calculate_CRC(ByVal message As String) As Integer
+        Dim crc As Integer = &HFFFF
+        For Each c As Char In message
+            crc = crc Xor (AscW(c) << 8)
+            For i As Integer = 1 To 8
+                crc = If((crc And &H8000) <> 0, (crc << 1) Xor &H1021, crc << 1) And &HFFFF
+            Next
+        Next
+        Return crc
+    End Function
+
+    ''' <summary>
+    ''' Handles the frame in bufferString ("LL,key,data,CRC" and ETX): a right CRC sets ReturnKey to the
+    ''' function key; "Z" answers the PIN with 1 (right) or 0 (wrong).
+    ''' </summary>
+    Private Sub Obsluha_Buffer()
+        Dim frame As String = bufferString.TrimEnd(Chr(3))
+        Zprava_prijata = False
+        StatusText = "RECEIVE: " & frame
+
+        Dim crcAt As Integer = frame.LastIndexOf(","c) + 1
+        If crcAt = 0 OrElse frame.Substring(crcAt) <> Calculate_CRC(frame.Substring(0, crcAt)).ToString("X4") Then
+            StatusText = "CRC Error: " & frame
+            Exit Sub
+        End If
+
+        Dim fields() As String = frame.Split(","c)
+        ReturnKey = fields(1)
+        If ReturnKey = "Z" Then
+            If fields(2) = "1" Then
+                System.Windows.Forms.MessageBox.Show(My.Resources.PasswordCorrect, "PIN", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
+                SetText("PIN OK", lblStatusPin)
+            Else
+                System.Windows.Forms.MessageBox.Show(My.Resources.PasswordWrong, "PIN", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+                SetText("READ ONLY", lblStatusPin)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Appends a line to mmStatus.
+    ''' </summary>
+    Public WriteOnly Property StatusText As String
+        Set(value As String)
+            OnUI(mmStatus, Sub() mmStatus.AppendText(value & vbCrLf))
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Runs work on the thread of the control (Invoke when required).
+    ''' </summary>
+    Private Sub OnUI(ByVal control As Control, ByVal work As Action)
+        If control.InvokeRequired Then
+            control.Invoke(work)
+        Else
+            work()
+        End If
+    End Sub
+
+    Public Sub SetText(ByVal text As String, ByVal control As Control)
+        OnUI(control, Sub() control.Text = text)
+    End Sub
+
+    Public Sub SetPic(ByVal image As Image, ByVal pic As DevExpress.XtraEditors.PictureEdit)
+        OnUI(pic, Sub() pic.EditValue = image)
+    End Sub
+
+    Public Sub SetVisible(ByVal visible As Boolean, ByVal control As Control)
+        OnUI(control, Sub() control.Visible = visible)
+    End Sub
+
+    Public Sub SetEnabled(ByVal enabled As Boolean, ByVal control As Control)
+        OnUI(control, Sub() control.Enabled = enabled)
+    End Sub
+
+    Public Sub SetSpinEdit(ByVal value As Decimal, ByVal spin As DevExpress.XtraEditors.SpinEdit)
+        OnUI(spin, Sub() spin.Value = value)
+    End Sub
+
+    ''' <summary>
+    ''' light_R_ERR on error, else light_R_ON or light_R_OFF.
+    ''' </summary>
+    Public Sub SetTimerImage(ByVal lightOn As Boolean, ByVal pic As DevExpress.XtraEditors.PictureEdit, ByVal isError As Boolean)
+        SetPic(If(isError, My.Resources.light_R_ERR, If(lightOn, My.Resources.light_R_ON, My.Resources.light_R_OFF)), pic)
+    End Sub
+
+    ''' <summary>
+    ''' Shows (wait cursor and the text in lblDebug) or clears a busy state.
+    ''' </summary>
+    Public Sub ProgressChange(ByVal busy As Boolean, ByVal text As String)
+        OnUI(Me, Sub()
+                     UseWaitCursor = busy
+                     lblDebug.Text = text
+                 End Sub)
     End Sub
 
 End Class

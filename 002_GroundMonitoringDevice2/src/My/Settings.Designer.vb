@@ -1,5 +1,3 @@
-Namespace My
-    
     <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Editors.SettingsDesigner.SettingsSingleFileGenerator", "14.0.0.0"),  _
      Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
     Partial Friend NotInheritable Class Settings
@@ -99,4 +97,3 @@ Namespace My
             End Set
         End Property
     End Class
-End Namespace

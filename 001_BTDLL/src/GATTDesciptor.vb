@@ -1,0 +1,2 @@
+Public Class GATTDesciptor
+End Class
