@@ -14,8 +14,10 @@ if [ -z "$BT_DEVICE_FILE" ]; then
     cp stubs/wclBluetooth/device.txt "$tmp/device.txt"
     export BT_DEVICE_FILE="$tmp/device.txt"
 fi
-trap 'kill $(jobs -p) 2>/dev/null' EXIT
 socat pty,raw,echo=0,link=/dev/ttyUSB0 pty,raw,echo=0,link="$tmp/serial" &
+pids=$!
+trap 'kill $pids' EXIT
 sleep 1
 mono stubs/SerialDevice/bin/Debug/SerialDevice.exe "$tmp/serial" 123456 &
+pids="$pids $!"
 mono 002_GroundMonitoringDevice2/src/bin/Debug/GroundMonitoringDevice2.exe

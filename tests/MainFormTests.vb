@@ -36,6 +36,7 @@ Public Class MainFormTests
         For Each p As Process In Processes.Where(Function(running) Not running.HasExited)
             p.Kill()
         Next
+        If Processes.Count > 0 Then IO.File.Delete(Port)
     End Sub
 
     Private Sub Answer(ByVal dialog As Form)
@@ -196,8 +197,12 @@ Public Class MainFormTests
         Form.Set_Up_Config(&H10)
         For Each language As String() In {({"1", "Cisterna připojena"}), ({"0", "Tanker connected"})}
             Form.cmbLanguage.SelectedIndex = CInt(language(0))
-            Dim parse As Tasks.Task = Tasks.Task.Run(Sub() Invoke(Form, "ParseDataBLERead", Frame))
-            Assert.True(WaitFor(Function() parse.IsCompleted))
+            Dim parse As New Thread(Sub()
+                                        Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("de")
+                                        Invoke(Form, "ParseDataBLERead", Frame)
+                                    End Sub)
+            parse.Start()
+            Assert.True(WaitFor(Function() Not parse.IsAlive))
             Assert.Equal(language(1), Form.Clamp1.lblState.Text)
         Next
     End Sub
