@@ -93,9 +93,12 @@ Namespace wclBluetooth
         Friend Const E_NOT_SUPPORTED As Integer = &H10006
         Friend Const E_PAIRING_FAILED As Integer = &H10007
 
+        Private Function FilePath() As String
+            Return Environment.GetEnvironmentVariable("BT_DEVICE_FILE")
+        End Function
+
         Friend Function Present() As Boolean
-            Dim path As String = Environment.GetEnvironmentVariable("BT_DEVICE_FILE")
-            Return Not String.IsNullOrEmpty(path) AndAlso File.Exists(path)
+            Return Not String.IsNullOrEmpty(FilePath()) AndAlso File.Exists(FilePath())
         End Function
 
         Private Function Fields(ByVal line As String) As String()
@@ -110,7 +113,7 @@ Namespace wclBluetooth
         Friend Function Load() As List(Of RemoteDevice)
             Dim devices As New List(Of RemoteDevice)
             If Not Present() Then Return devices
-            Dim lines() As String = File.ReadAllLines(Environment.GetEnvironmentVariable("BT_DEVICE_FILE"))
+            Dim lines() As String = File.ReadAllLines(FilePath())
             Dim handle As UShort = 0
             Dim service As wclGattService = Nothing
             For i As Integer = 0 To lines.Length - 1
@@ -147,15 +150,14 @@ Namespace wclBluetooth
 
         ''' <summary>Sets one whitespace-separated field of one line and saves the file.</summary>
         Friend Sub Save(ByVal line As Integer, ByVal field As Integer, ByVal value As String)
-            Dim path As String = Environment.GetEnvironmentVariable("BT_DEVICE_FILE")
-            Dim lines() As String = File.ReadAllLines(path)
+            Dim lines() As String = File.ReadAllLines(FilePath())
             Dim f As New List(Of String)(Fields(lines(line)))
             While f.Count <= field
                 f.Add("")
             End While
             f(field) = value
             lines(line) = String.Join(" ", f)
-            File.WriteAllLines(path, lines)
+            File.WriteAllLines(FilePath(), lines)
         End Sub
 
         Friend Function Find(ByVal address As Long, ByRef device As RemoteDevice) As Integer
