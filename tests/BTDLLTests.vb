@@ -153,9 +153,15 @@ Public Class BTDLLTests
         Assert.Contains("FULL MEMORY!", dll.ERROR_Line)
 
         dll.PreviewEvents()
-        Assert.True(WaitFor(Function() dll.tool IsNot Nothing AndAlso dll.tool.Visible))
+        Assert.True(WaitFor(Function()
+                                dll.TraceEvent(0, "OPENING", "", "", 1) ' from this thread while the viewer's thread opens its window
+                                Return dll.tool IsNot Nothing AndAlso dll.tool.Visible
+                            End Function))
         dll.TraceEvent(0, "LIVE", "", "", 1)
         Assert.True(WaitFor(Function() dll.tool.Controls("txtEvents").Text.StartsWith(dll.ERROR_Line.Substring(0, 20)) And dll.tool.Controls("txtEvents").Text.Contains("LIVE")))
+        dll.tool.Invoke(New MethodInvoker(AddressOf Application.DoEvents)) ' the viewer is idle, as when a user stops it
         dll.StopPreviewEvents()
+        Assert.True(WaitFor(Function() dll.tool.IsDisposed))
+        dll.TraceEvent(0, "AFTER", "", "", 1)
     End Sub
 End Class

@@ -79,7 +79,11 @@ Exit01:
     Public Sub Task_A()
         tool = New EventViewer
         tool.DLL = Me
-        Application.Run(tool)
+        Try
+            Application.Run(tool)
+        Finally
+            Application.ExitThread() ' disposes the window: when StopPreviewEvents aborts this thread, Mono leaves it on screen
+        End Try
     End Sub
 
 

@@ -14,18 +14,22 @@ Public Class EventViewer
         Controls.Add(txtEvents)
     End Sub
 
-    Private Sub EventViewer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    ' Not on Load: under Mono, Load comes before the form knows its thread, so InvokeRequired answers False on the others.
+    Private Sub EventViewer_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         AddHandler DLL.NewTrace, AddressOf ShowEvents
         ShowEvents()
     End Sub
 
-    Private Sub EventViewer_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub EventViewer_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
         RemoveHandler DLL.NewTrace, AddressOf ShowEvents
     End Sub
 
     Private Sub ShowEvents()
         If InvokeRequired Then
-            BeginInvoke(New MethodInvoker(AddressOf ShowEvents))
+            Try
+                BeginInvoke(New MethodInvoker(AddressOf ShowEvents))
+            Catch ex As InvalidOperationException ' a trace from another thread while the window is being disposed
+            End Try
         Else
             txtEvents.Text = DLL.ERROR_Line
         End If
