@@ -226,14 +226,15 @@ Public Class MainFormTests
         Form.cmbCOM.SelectedIndex = -1
         Form.btnConnect.PerformClick()
         Assert.Contains("Failed to connect.", Driver.Messages)
+        Form.SendPassword(True) ' no reply has come yet, and none can
 
         Dim device As String = PtyPair()
         Processes.Add(Process.Start("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SerialDevice.exe") & """ " & device & " 123456"))
         Form.SendPassword(True)
         Assert.True(WaitFor(Function() Form.lblStatusPin.Text = "PIN OK" And Driver.Messages.Contains("Password correct")))
         Pin = "654321"
-        Form.SendPassword(True)
-        Assert.True(WaitFor(Function() Form.lblStatusPin.Text = "READ ONLY" And Driver.Messages.Contains("Wrong password")))
+        Form.SendPassword(True) ' waits for its own reply, not ended by the first one's key
+        Assert.True(Form.lblStatusPin.Text = "READ ONLY" And Driver.Messages.Contains("Wrong password"))
         Form.btnConnect.PerformClick()
         Assert.False(Form.COMPort.IsOpen)
     End Sub

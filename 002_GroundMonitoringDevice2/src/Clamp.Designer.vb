@@ -110,7 +110,7 @@ Partial Class Clamp
         Me.spUpper.Properties.Mask.SaveLiteral = CType(resources.GetObject("spUpper.Properties.Mask.SaveLiteral"), Boolean)
         Me.spUpper.Properties.Mask.ShowPlaceHolders = CType(resources.GetObject("spUpper.Properties.Mask.ShowPlaceHolders"), Boolean)
         Me.spUpper.Properties.Mask.UseMaskAsDisplayFormat = CType(resources.GetObject("spUpper.Properties.Mask.UseMaskAsDisplayFormat"), Boolean)
-        Me.spUpper.Properties.MaxValue = New Decimal(New Integer() {225, 0, 0, 0})
+        Me.spUpper.Properties.MaxValue = New Decimal(New Integer() {255, 0, 0, 0})
         Me.spUpper.Properties.MinValue = New Decimal(New Integer() {7, 0, 0, 0})
         Me.spUpper.Properties.NullValuePrompt = resources.GetString("spUpper.Properties.NullValuePrompt")
         Me.spUpper.Properties.NullValuePromptShowForEmptyValue = CType(resources.GetObject("spUpper.Properties.NullValuePromptShowForEmptyValue"), Boolean)

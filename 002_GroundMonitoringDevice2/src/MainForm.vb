@@ -124,13 +124,16 @@ Partial Public Class MainForm
 
         My.Application.DoEvents()
 
-        ' A failed write is swallowed, and the wait for the reply still runs.
+        ' The key of an earlier reply must not end this wait. A failed write is reported, and no
+        ' reply is waited for.
+        ReturnKey = ""
         Try
             COMPort.Write(outstring)
 
             StatusText = "SEND: " & outstring
         Catch ex As Exception
-
+            StatusText = ex.Message
+            Exit Sub
         End Try
 
         LoopCount = 0
