@@ -48,6 +48,10 @@ Public Class BTDLLTests
         Assert.True(dll.SearchFinalized)
         Assert.Equal("No one Bluetooth Radio found.", dll.EventList.Last.Param)
         Assert.Equal(2, dll.EventList.Last.EventType)
+        Dim device As New Device With {.BTAddress = "00A0C0FFEE01"}
+        Assert.Equal("000000FF", dll.GetRSSI(device))
+        dll.RefreshData(device)
+        Assert.Equal("Error: 0x000000FF", device.BTError)
     End Sub
 
     <Fact>
@@ -102,15 +106,17 @@ Public Class BTDLLTests
         Dim dll As DLLMain = Connected()
         Assert.Equal(New Byte() {1, 44, 1, 24}, dll.ReadCharteristic(dll.CharList(0)).Take(4))
         Assert.Equal(0, dll.WriteData(Nothing, "FFF2", 4, {1, 2}))
-        Assert.Contains("FFF2 read,write 003200960102007800", IO.File.ReadAllText(file))
+        Assert.Equal(dll.InternalError, dll.WriteData(Nothing, "FFF2", 12, {1, 2, 3, 4})) ' past the end of its 14 bytes
+        Assert.Contains("FFF2 read,write 0032009601020078001E00640033", IO.File.ReadAllText(file))
     End Sub
 
     <Fact>
     Public Sub ReadErrors()
-        NewDeviceFile()
+        NewDeviceFile("FFF3 read,write 0000000000000000000000000000", "FFF3 read,write")
         Dim dll As DLLMain = Connected()
         Dim status As GATTCharacter = dll.CharList(0)
         Assert.Equal(dll.InternalError, dll.ReadCharteristic(Nothing)(0))
+        Assert.Null(dll.ReadCharteristic(dll.CharList(2))) ' no data, without an error code
 
         Dim unknown As New GATTCharacter With {.Character = New wclGattCharacteristic With {.Handle = 99}}
         Assert.Null(dll.ReadCharteristic(unknown))

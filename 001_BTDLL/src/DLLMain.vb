@@ -137,7 +137,7 @@ Exit01:
         Dim Address As Int64 = Convert.ToInt64(Device.BTAddress, 16)
         BTRadio = GetRadio()
         Dim RSSI As SByte
-        Dim Error1 As Integer = BTRadio.GetRemoteRssi(Address, RSSI)
+        Dim Error1 As Integer = If(BTRadio Is Nothing, InternalError, BTRadio.GetRemoteRssi(Address, RSSI))
         If Error1 <> 0 Then
             GetRSSI = Error1.ToString("X8")
         Else
@@ -150,7 +150,7 @@ Exit01:
         Dim Name As String = ""
 
         Dim Address As Int64 = Convert.ToInt64(device.BTAddress, 16)
-        Dim Error1 As Integer = BTRadio.GetRemoteName(Address, Name)
+        Dim Error1 As Integer = If(BTRadio Is Nothing, InternalError, BTRadio.GetRemoteName(Address, Name))
 
         If Error1 <> 0 Then
             device.BTError = "Error: 0x" + Error1.ToString("X8")
@@ -236,7 +236,7 @@ Exit01:
                 End If
                 If DeviceNameRestriction1 <> "" Then
                     Dim S As String = Name.ToUpper
-                    If ((S.Contains(DeviceNameRestriction1)) Or (S.Contains(DeviceNameRestriction2))) Then
+                    If ((S.Contains(DeviceNameRestriction1)) Or (DeviceNameRestriction2 <> "" And S.Contains(DeviceNameRestriction2))) Then
 
                     Else
                         DeviceThrashList.Add(Device)
@@ -348,7 +348,7 @@ Exit01:
 
             Dim GATTService1 As New GATTService
             GATTService1.UUID = sUUID
-            GATTService1.UUIDString = Service.Uuid.IsShortUuid.ToString
+            GATTService1.UUIDString = sUUID
             GATTService1.Handle = Service.Handle.ToString("X4")
             GATTService1.Service = Service
             ServiceList.Add(GATTService1)
@@ -423,7 +423,7 @@ Exit01:
 
         Do
             If Client.State <> wclClientState.csConnected Then
-                data = BitConverter.GetBytes(255)
+                data = BitConverter.GetBytes(InternalError)
                 TraceEvent(0, "NOT CONNECTED", "---", "", EventType_Error)
                 Return data
             End If
@@ -448,7 +448,7 @@ Exit01:
         Loop
 
         Dim R As String = ""
-        If Error1 = 0 Then
+        If Error1 = 0 And data IsNot Nothing Then
             For Each s In data
                 R = R + " " + s.ToString
             Next
@@ -485,6 +485,7 @@ Exit01:
         End If
 
         data = ReadCharteristic(WriteChar)
+        If data Is Nothing OrElse position + newvalue.Length > data.Length Then Return InternalError
 
         For I = 0 To newvalue.Length - 1
             data(position + I) = newvalue(I)
@@ -558,6 +559,7 @@ Exit01:
         TraceEvent(Client.Address, "CLIENT FORCE DISCONNECT", "SW Request", "", EventType_Error)
 
         Try
+            Client.Disconnect()
             Client = Nothing
         Catch ex As Exception
         End Try

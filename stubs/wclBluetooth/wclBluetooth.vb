@@ -1,8 +1,8 @@
 ' STAND-IN for the commercial wclBluetooth library (namespaces wclBluetooth and wclCommunication),
 ' which cannot be had here. Only the members that BT_DLL calls. The Bluetooth LE devices it "finds"
 ' are read from a plain device file whose path the environment variable BT_DEVICE_FILE gives (format
-' in README.md). Reads return the stored value; a write stores it and saves the file. No file: no
-' radio. Failures return non-zero error codes.
+' in README.md). Reads return the stored value (no data where none is stored); a write stores it and
+' saves the file. No file: no radio. Failures return non-zero error codes.
 Imports System.IO
 
 Namespace wclCommunication
@@ -373,7 +373,7 @@ Namespace wclBluetooth
             Dim result As Integer = Locate(Characteristic, found, index)
             If result <> 0 Then Return result
             If Not found.Characteristics(index).IsReadable Then Return E_NOT_SUPPORTED
-            Value = found.Values(index)
+            Value = If(found.Values(index).Length = 0, Nothing, found.Values(index))
             Return 0
         End Function
 
