@@ -646,7 +646,6 @@ Partial Public Class MainForm
             Exit Sub
         End Try
 
-        ReturnKey = ""
         AddHandler COMPort.DataReceived, AddressOf COMPort_OnComm
         If Type.GetType("Mono.Runtime") IsNot Nothing Then PollTimer.Start()
         btnConnect.Text = My.Resources.Disconnect
