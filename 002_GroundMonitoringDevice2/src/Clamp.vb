@@ -6,7 +6,7 @@ Public Class Clamp
         spLower.ToolTip = My.Resources.LowerLimit
     End Sub
 
-    Private Sub btnLower_Click(sender As Object, e As EventArgs) Handles btnWriteLimits.Click
+    Private Sub btnWriteLimits_Click(sender As Object, e As EventArgs) Handles btnWriteLimits.Click
         ' Disabled for the whole write to the device.
         btnWriteLimits.Enabled = False
         ' MainForm receives this panel itself, not the limit values.
