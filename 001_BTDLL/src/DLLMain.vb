@@ -66,7 +66,7 @@ Public Class DLLMain
 
 
     Public Sub PreviewEvents()
-        th = New Thread(AddressOf Task_A)
+        th = New Thread(AddressOf RunEventViewer)
         th.Start()
     End Sub
 
@@ -76,7 +76,7 @@ Public Class DLLMain
 Exit01:
     End Sub
 
-    Public Sub Task_A()
+    Public Sub RunEventViewer()
         tool = New EventViewer
         tool.DLL = Me
         Try
@@ -173,12 +173,12 @@ Exit01:
 
         If EventList.Count > 500 Then
             EventList.Clear()
-            ERROR_Line = DateTime.Now.ToString("HH:mm:ss") + "-FULL MEMORY!" + Chr(13) + Chr(10) + "---CLEAR---" + Chr(13) + Chr(10)
+            ERROR_Line = DateTime.Now.ToString("HH:mm:ss") + "-FULL MEMORY!" + vbCrLf + "---CLEAR---" + vbCrLf
         End If
 
         EventList.Add(Event1)
 
-        ERROR_Line = DateTime.Now.ToString("HH:mm:ss") + "-" + [Event] + "{" + Address.ToString("X12") + "}(" + Param + "):" + Value + Chr(13) + Chr(10) + ERROR_Line
+        ERROR_Line = DateTime.Now.ToString("HH:mm:ss") + "-" + [Event] + "{" + Address.ToString("X12") + "}(" + Param + "):" + Value + vbCrLf + ERROR_Line
 
         RaiseEvent NewTrace()
 
@@ -206,7 +206,7 @@ Exit01:
             Device.DevType = DevType
         End If
 
-        TraceEvent(Address, "Device found", Device.BTAddress.ToString, "", EventType_Event)
+        TraceEvent(Address, "Device found", Device.BTAddress, "", EventType_Event)
 
     End Sub
     Public Sub Manager_OnDiscoveringCompleted(ByVal Sender As Object, ByVal Radio As wclBluetoothRadio, ByVal [Error] As Integer) Handles Manager.OnDiscoveringCompleted
@@ -412,7 +412,7 @@ Exit01:
     Public Function ReadCharteristic(ByVal Character As Object) As Byte()
         Dim data() As Byte = Nothing
 
-        Dim reputationCount As Integer = 0
+        Dim repeatCount As Integer = 0
         Dim Error1 As Integer
 
 
@@ -430,15 +430,15 @@ Exit01:
 
             Error1 = Client.ReadCharacteristicValue(Character.Character, wclGattOperationFlag.goReadFromDevice, data, wclGattProtectionLevel.plNone)
 
-            If (data Is Nothing) And (reputationCount <= 2) Then
-                reputationCount = reputationCount + 1
-                TraceEvent(0, "REPEAT 001", "REP:" + reputationCount.ToString, "", EventType_Error)
+            If (data Is Nothing) And (repeatCount <= 2) Then
+                repeatCount = repeatCount + 1
+                TraceEvent(0, "REPEAT 001", "REP:" + repeatCount.ToString, "", EventType_Error)
             Else
 
                 If (Error1 = 0) Then Exit Do
-                If reputationCount <= 2 Then
-                    reputationCount = reputationCount + 1
-                    TraceEvent(0, "REPEAT 002", "REP:" + reputationCount.ToString, "", EventType_Error)
+                If repeatCount <= 2 Then
+                    repeatCount = repeatCount + 1
+                    TraceEvent(0, "REPEAT 002", "REP:" + repeatCount.ToString, "", EventType_Error)
                 Else
                     TraceEvent(0, "READ CHARACTER VALUE ERROR", "Error: 0x" + Error1.ToString("X8"), "", EventType_Error)
                     Exit Do
@@ -542,8 +542,7 @@ Exit01:
     Public Sub DLLDisconnect()
         Try
             TraceEvent(Client.Address, "CLIENT DISCONNECT", "SW Request", "", EventType_Event)
-            Dim Error1 As Integer = 0
-            Error1 = Client.Disconnect()
+            Dim Error1 As Integer = Client.Disconnect()
             If Error1 <> 0 Then
                 TraceEvent(0, "DISCONNECT ERROR", "Error DISCONNECT: 0x" & Error1.ToString("X8"), "", EventType_Error)
             End If
@@ -576,39 +575,31 @@ Exit01:
     End Function
     Public Function CheckStatus() As StatusObj
 
-        Dim idle, init, conn, con, disc As Integer
-
-        idle = 0
-        init = 1
-        conn = 2
-        con = 3
-        disc = 4
-
-        If Client Is Nothing = False Then
+        If Client IsNot Nothing Then
             'check status ---> DISCONN/CONN/DISCONNECTING atd.
-            If ((statusInt <> Client.State)) Then
+            If statusInt <> Client.State Then
                 Select Case Client.State
-                    Case 0 ' DISCONNECTED
+                    Case wclClientState.csDisconnected
                         pic = My.Resources.BT_OFF
                         statusCon = False
                         statusInt = 0
                         statusText = "DISCONNECTED"
-                    Case 1 ' PREPARING
+                    Case wclClientState.csPreparing
                         pic = My.Resources.BT_LOAD
                         statusCon = False
                         statusInt = 1
                         statusText = "PREPARING"
-                    Case 2 ' CONNECTING
+                    Case wclClientState.csConnecting
                         pic = My.Resources.BT_LOAD
                         statusCon = False
                         statusInt = 2
                         statusText = "CONNECTING"
-                    Case 3 ' CONNECTED
+                    Case wclClientState.csConnected
                         pic = My.Resources.BT_ON
                         statusCon = True
                         statusInt = 3
                         statusText = "CONNECTED"
-                    Case 4 ' DISCONNECTING
+                    Case wclClientState.csDisconnecting
                         pic = My.Resources.BT_LOAD
                         statusCon = False
                         statusInt = 4
@@ -636,7 +627,7 @@ Exit01:
         ExportStatusObj.statusInt = statusInt
         ExportStatusObj.statusText = statusText
 
-        If Client Is Nothing = False Then
+        If Client IsNot Nothing Then
             CheckStatus = ExportStatusObj
         Else
             CheckStatus = Nothing
