@@ -237,9 +237,7 @@ Partial Public Class MainForm
                 If My.Settings.COMType = False Then
 
 
-                    Dim AcMessage As String = ""
-
-                    AcMessage = "Z," & TmpPIN
+                    Dim AcMessage As String = "Z," & TmpPIN
 
 
                     AcMessage = Calculate_message_lenght(AcMessage)
@@ -254,10 +252,8 @@ Partial Public Class MainForm
                     ' hence the reversed copy: PIN 1234 (0x000004D2) becomes 00 00 04 D2.
                     Dim writebytes() As Byte = New Byte(14 - 1) {}
 
-                    Dim pomscale As Byte()
-                    pomscale = Nothing
                     ' CInt throws if the PIN text is not a whole number within Integer range.
-                    pomscale = BitConverter.GetBytes(CInt(TmpPIN))
+                    Dim pomscale As Byte() = BitConverter.GetBytes(CInt(TmpPIN))
 
                     writebytes(0) = pomscale(3)
                     writebytes(1) = pomscale(2)
@@ -309,8 +305,9 @@ Partial Public Class MainForm
             StatusText = "ERROR - no data!!!"
             Exit Sub
         End If
-        ' A first byte of 255 marks a frame that is ignored entirely.
-        If value(0) = 255 Then Exit Sub
+        ' A first byte of 255, BT_DLL's InternalError as a failed read gives it, marks a frame that is
+        ' ignored entirely.
+        If value(0) = BLE.InternalError Then Exit Sub
 
         For Each b As Byte In value
             txt &= " - " & b.ToString
@@ -330,10 +327,10 @@ Partial Public Class MainForm
         ' With chcBB checked only the big bag reading is shown, otherwise both clamps.
         If chcBB.Checked = True Then
 
-            SetText(Val(PomADBigbag), BigBag.lblAD)
+            SetText(PomADBigbag, BigBag.lblAD)
         Else
-            SetText(Val(PomADClamp1), Clamp1.lblAD)
-            SetText(Val(PomADClamp2), Clamp2.lblAD)
+            SetText(PomADClamp1, Clamp1.lblAD)
+            SetText(PomADClamp2, Clamp2.lblAD)
         End If
 
         Dim state1 As Integer = value(7) + value(6) * 256
@@ -350,7 +347,7 @@ Partial Public Class MainForm
         End If
         ' Bit 0 of the word in bytes 24-25 (the lowest bit of byte 25) drives ServiceMode and
         ' every SetVisible and SetEnabled below.
-        Dim BitArray1 As New System.Collections.BitArray(BitConverter.GetBytes(value(25) + value(24) * 256))
+        Dim ServiceBits As New System.Collections.BitArray(BitConverter.GetBytes(value(25) + value(24) * 256))
 
         ' Only the first frame after SendPassword raises the PIN message. The watchdog is stopped
         ' before the modal message box, which blocks until it is dismissed.
@@ -358,7 +355,7 @@ Partial Public Class MainForm
             WatchDog.Change(Timeout.Infinite, Timeout.Infinite)
             Thread.Sleep(100)
             CheckThePIN = False
-            If BitArray1(0) = True Then
+            If ServiceBits(0) = True Then
                 StatusText = "Password OK"
 
                 System.Windows.Forms.MessageBox.Show(My.Resources.PINOK, "PIN", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
@@ -373,34 +370,31 @@ Partial Public Class MainForm
 
             End If
 
-            ServiceMode = BitArray1(0)
-            SetVisible(BitArray1(0), gcServiceMode)
-            SetEnabled(BitArray1(0), btnEditSN)
-            SetEnabled(BitArray1(0), Clamp1.btnWriteLimits)
-            SetEnabled(BitArray1(0), Clamp2.btnWriteLimits)
-            SetEnabled(BitArray1(0), BigBag.btnWriteLimits)
-            SetEnabled(BitArray1(0), Clamp2.spLower)
-            SetEnabled(BitArray1(0), Clamp2.spUpper)
+            ServiceMode = ServiceBits(0)
+            SetVisible(ServiceBits(0), gcServiceMode)
+            SetEnabled(ServiceBits(0), btnEditSN)
+            SetEnabled(ServiceBits(0), Clamp1.btnWriteLimits)
+            SetEnabled(ServiceBits(0), Clamp2.btnWriteLimits)
+            SetEnabled(ServiceBits(0), BigBag.btnWriteLimits)
+            SetEnabled(ServiceBits(0), Clamp2.spLower)
+            SetEnabled(ServiceBits(0), Clamp2.spUpper)
 
 
         End If
         ' Catches service-mode changes that arrive without a PIN request. Right after the block
         ' above the values already match, so the controls are not set twice.
-        If ServiceMode <> BitArray1(0) Then
-            ServiceMode = BitArray1(0)
-            SetVisible(BitArray1(0), gcServiceMode)
-            SetEnabled(BitArray1(0), btnEditSN)
-            SetEnabled(BitArray1(0), Clamp1.btnWriteLimits)
-            SetEnabled(BitArray1(0), Clamp2.btnWriteLimits)
-            SetEnabled(BitArray1(0), BigBag.btnWriteLimits)
-            SetEnabled(BitArray1(0), Clamp2.spLower)
-            SetEnabled(BitArray1(0), Clamp2.spUpper)
+        If ServiceMode <> ServiceBits(0) Then
+            ServiceMode = ServiceBits(0)
+            SetVisible(ServiceBits(0), gcServiceMode)
+            SetEnabled(ServiceBits(0), btnEditSN)
+            SetEnabled(ServiceBits(0), Clamp1.btnWriteLimits)
+            SetEnabled(ServiceBits(0), Clamp2.btnWriteLimits)
+            SetEnabled(ServiceBits(0), BigBag.btnWriteLimits)
+            SetEnabled(ServiceBits(0), Clamp2.spLower)
+            SetEnabled(ServiceBits(0), Clamp2.spUpper)
         End If
 
 
-        Dim BitArray_1 As New System.Collections.BitArray(BitConverter.GetBytes(state1))
-        Dim BitArray_2 As New System.Collections.BitArray(BitConverter.GetBytes(state2))
-        Dim BitArray_3 As New System.Collections.BitArray(BitConverter.GetBytes(state3))
         If chcClamp1.Checked = True Then
 
             ' States 0 and 4 show red, and 1 shows Grounded with red. States 2 and 6 show Tanker
@@ -542,12 +536,12 @@ Partial Public Class MainForm
         If BLEDataIn <> txt Or BLEDataIn = "" Then
             ' Needs at least 14 bytes. Six big-endian words give the lower and upper limits for
             ' clamp 1, clamp 2 and the big bag, and byte 13 goes to Set_Up_Config.
-            SetSpinEdit(Val((value(1) + value(0) * 256)), Clamp1.spLower)
-            SetSpinEdit(Val((value(3) + value(2) * 256)), Clamp1.spUpper)
-            SetSpinEdit(Val((value(5) + value(4) * 256)), Clamp2.spLower)
-            SetSpinEdit(Val((value(7) + value(6) * 256)), Clamp2.spUpper)
-            SetSpinEdit(Val((value(9) + value(8) * 256)), BigBag.spLower)
-            SetSpinEdit(Val((value(11) + value(10) * 256)), BigBag.spUpper)
+            SetSpinEdit(value(1) + value(0) * 256, Clamp1.spLower)
+            SetSpinEdit(value(3) + value(2) * 256, Clamp1.spUpper)
+            SetSpinEdit(value(5) + value(4) * 256, Clamp2.spLower)
+            SetSpinEdit(value(7) + value(6) * 256, Clamp2.spUpper)
+            SetSpinEdit(value(9) + value(8) * 256, BigBag.spLower)
+            SetSpinEdit(value(11) + value(10) * 256, BigBag.spUpper)
 
             Set_Up_Config(value(13))
 
@@ -555,10 +549,6 @@ Partial Public Class MainForm
 
             StatusText = txt
 
-            Exit Sub
-
-        Else
-            Exit Sub
         End If
 
     End Sub
