@@ -3,7 +3,7 @@ Imports BT_DLL
 Imports wclBluetooth
 
 ''' <summary>
-''' BT_DLL's jobs through DLLMain, as a caller uses it, on a device file in a temp folder.
+''' BT_DLL's public calls through DLLMain, as a caller uses them, on a device file in a temp folder.
 ''' </summary>
 Public Class BTDLLTests
 

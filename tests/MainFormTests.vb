@@ -4,7 +4,7 @@ Imports System.Threading
 Imports GroundMonitoringDevice2
 
 ''' <summary>
-''' GroundMonitoringDevice2's jobs through MainForm, shown under Xvfb: the default instance, which Clamp
+''' What GroundMonitoringDevice2 does, through MainForm, shown under Xvfb: the default instance, which Clamp
 ''' reaches as MainForm. Dialogs are answered as a user would: the first device, the PIN in Pin.
 ''' </summary>
 Public Class MainFormTests
