@@ -189,7 +189,7 @@ Exit01:
 
     Public Sub Manager_OnDeviceFound(ByVal Sender As Object, ByVal Radio As wclBluetoothRadio, ByVal Address As Int64) Handles Manager.OnDeviceFound
 
-        Dim DevType As wclBluetoothDeviceType = CType(1, wclBluetoothDeviceType)
+        Dim DevType As wclBluetoothDeviceType
 
         Dim Error1 As Integer = Radio.GetRemoteDeviceType(Address, DevType)
 
